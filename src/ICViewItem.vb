@@ -194,6 +194,7 @@ Public Class ICViewItem
                 With rptshow
                     .WebBrowser1.DocumentText = msResponse
                     .ShowDialog()
+                    .Dispose()
                 End With
             End If
         End If
@@ -259,9 +260,9 @@ Public Class ICViewItem
         ' ''start body tag
         HtmlString.Append("<body>")
         HtmlString.Append("<br />")
-        ' The company name comes from scompnameprint and is inserted into the heading as it
-        ' stands.
-        HtmlString.Append("<center><h1>" & scompnameprint & "</center></h1>")
+        ' The company name comes from scompnameprint. It and the item data below are HTML-encoded
+        ' into the page.
+        HtmlString.Append("<center><h1>" & Net.WebUtility.HtmlEncode(scompnameprint) & "</center></h1>")
         HtmlString.Append("<center><h3>Chart of Items</center></h3>")
         HtmlString.Append("<br />")
 
@@ -382,11 +383,11 @@ Public Class ICViewItem
                 HtmlString.Append("&nbsp")
                 HtmlString.Append("</td>")
                 HtmlString.Append("<td align='left' valign='top' style='border: solid 2px blue;'>")
-                HtmlString.Append("<span style='font-size:18px;'>Category : " & msItemCate & "</span>")
+                HtmlString.Append("<span style='font-size:18px;'>Category : " & Net.WebUtility.HtmlEncode(msItemCate) & "</span>")
                 HtmlString.Append("</td>")
                 HtmlString.Append("<td align='left' valign='top' style='border: solid 2px blue;'>")
                 ' The brand description is printed under the "Sub Category" label.
-                HtmlString.Append("<span style='font-size:18px;'>Sub Category : " & msBrand & "</span>")
+                HtmlString.Append("<span style='font-size:18px;'>Sub Category : " & Net.WebUtility.HtmlEncode(msBrand) & "</span>")
                 HtmlString.Append("</td>")
                 HtmlString.Append("<td align='left' valign='top' style='border: solid 1px blue;'>")
                 HtmlString.Append("&nbsp")
@@ -411,7 +412,7 @@ Public Class ICViewItem
                 If Len(Trim(DataGridView1.Rows(i).Cells("itemcode").Value)) <= 0 Then
                     HtmlString.Append("&nbsp")
                 Else
-                    HtmlString.Append(DataGridView1.Rows(i).Cells("itemcode").Value)
+                    HtmlString.Append(Net.WebUtility.HtmlEncode(DataGridView1.Rows(i).Cells("itemcode").Value))
                 End If
             End If
             HtmlString.Append("</td>")
@@ -422,7 +423,7 @@ Public Class ICViewItem
                 If Len(Trim(DataGridView1.Rows(i).Cells("itemdesc").Value)) <= 0 Then
                     HtmlString.Append("&nbsp")
                 Else
-                    HtmlString.Append(DataGridView1.Rows(i).Cells("itemdesc").Value)
+                    HtmlString.Append(Net.WebUtility.HtmlEncode(DataGridView1.Rows(i).Cells("itemdesc").Value))
                 End If
             End If
             HtmlString.Append("</td>")
@@ -433,7 +434,7 @@ Public Class ICViewItem
                 If Len(Trim(DataGridView1.Rows(i).Cells("pkngunit").Value)) <= 0 Then
                     HtmlString.Append("&nbsp")
                 Else
-                    HtmlString.Append(DataGridView1.Rows(i).Cells("pkngunit").Value)
+                    HtmlString.Append(Net.WebUtility.HtmlEncode(DataGridView1.Rows(i).Cells("pkngunit").Value))
                 End If
             End If
             HtmlString.Append("</td>")

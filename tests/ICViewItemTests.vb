@@ -104,13 +104,16 @@ Public Class ICViewItemTests
 
     <Fact>
     Public Sub PrintShowsReportGroupedByCategoryAndBrand()
+        Exec("update icitems set itemdesc=@p0 where itemcode=@p1", "Bolt <M8> & nut", "ZTI5")
+        scompnameprint = "Smith & <Sons>"
         Assert.IsNotType(Of ShowHTMLRpt)(OnModal(Sub() frm.cmdPrnt.PerformClick(), Sub(f) f.Close()))
 
         frm.cmdShowReport.PerformClick()
         Assert.IsType(Of ShowHTMLRpt)(OnModal(Sub() frm.cmdPrnt.PerformClick(), Sub(f) f.Close()))
 
         Dim html As String = CallHidden(frm, "ConvertToHtmlFile")
-        Assert.Contains("<h1>" & scompnameprint, html)
+        Assert.Contains("<h1>Smith &amp; &lt;Sons&gt;</center>", html)
+        Assert.Contains(">Bolt &lt;M8&gt; &amp; nut<", html)
         Dim order = Regex.Matches(html, "Category : (ZT \w+)</span>.*?Sub Category : (ZT \w+)</span>|>(ZTI\d)<").Cast(Of Match).
             Select(Function(m) If(m.Groups(3).Success, m.Groups(3).Value, m.Groups(1).Value & "/" & m.Groups(2).Value))
         Assert.Equal({"ZT Alpha/ZT Acme", "ZTI3", "ZTI5", "ZT Alpha/ZT Zen", "ZTI4", "ZT Beta/ZT Acme", "ZTI1"}, order)
