@@ -47,7 +47,7 @@ Public Class ICViewItem
                 Return MyBase.ProcessCmdKey(msg, keyData)
         End Select
     End Function
-    Private Sub GLListAcct_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub ICViewItem_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text = sMenudesc
         ' sAccess holds one "1"/"0" flag per right, by position. Mid returns "" past the end of
         ' the string, so a short string denies the missing rights. Position 5 is not read here.
@@ -61,14 +61,14 @@ Public Class ICViewItem
         cmdPrnt.Visible = AlowPrnt
     End Sub
 
-    Private Sub h_acctcdfm_Click(sender As Object, e As EventArgs) Handles h_itemcdfm.Click
+    Private Sub h_itemcdfm_Click(sender As Object, e As EventArgs) Handles h_itemcdfm.Click
         ' HelpShow's return value replaces the box text, so whatever the lookup returns, including
         ' an empty string, overwrites the typed value.
         itemcdfm.Text = HelpShow("itemcode", Me.Name, itemcdfm.Text, "itemcode", sBranCode, "")
         itemcdfm.Focus()
     End Sub
 
-    Private Sub acctcdfm_KeyDown(sender As Object, e As KeyEventArgs) Handles itemcdfm.KeyDown
+    Private Sub itemcdfm_KeyDown(sender As Object, e As KeyEventArgs) Handles itemcdfm.KeyDown
         Dim sHelp As String
 
         ' F2 opens the same item-code lookup as the ">" button.
@@ -204,7 +204,7 @@ Public Class ICViewItem
         Me.Close()
     End Sub
 
-    Private Sub ListAcct_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+    Private Sub ICViewItem_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         Me.Cursor = Cursors.Default
     End Sub
 
