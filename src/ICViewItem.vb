@@ -26,7 +26,7 @@ Public Class ICViewItem
         ' with modifier keys held.
         Select Case DirectCast(msg.WParam.ToInt32(), System.Windows.Forms.Keys)
             Case System.Windows.Forms.Keys.Enter
-                Dim strFocusName As String = Me.ActiveControl.[GetType]().Name.Trim.ToString.ToUpper()
+                Dim strFocusName As String = Me.ActiveControl.[GetType]().Name.Trim.ToUpper()
 
                 ' Enter moves to the next control, like Tab, but only when the focused control's
                 ' type name is exactly TextBox, ComboBox or DateTimePicker. Derived control types
@@ -69,8 +69,6 @@ Public Class ICViewItem
     End Sub
 
     Private Sub itemcdfm_KeyDown(sender As Object, e As KeyEventArgs) Handles itemcdfm.KeyDown
-        Dim sHelp As String
-
         ' F2 opens the same item-code lookup as the ">" button.
         If e.KeyCode = Keys.F2 Then
             itemcdfm.Text = HelpShow("itemcode", Me.Name, itemcdfm.Text, "itemcode", sBranCode, "")
@@ -84,8 +82,6 @@ Public Class ICViewItem
     End Sub
 
     Private Sub brandcdfm_KeyDown(sender As Object, e As KeyEventArgs) Handles brandcdfm.KeyDown
-        Dim sHelp As String
-
         ' F2 opens the same brand lookup as the ">" button.
         If e.KeyCode = Keys.F2 Then
             brandcdfm.Text = HelpShow("BRANDCODE", Me.Name, brandcdfm.Text, "brandcode", sBranCode, "")
@@ -173,7 +169,6 @@ Public Class ICViewItem
     ''' </summary>
     Private Sub RefrPrnt(ByVal destout As Integer)
         Dim msResponse As String
-        Dim HTMLView As ShowHTMLRpt
         misErrors = Nothing
         If misErrors > 0 Then
             Exit Sub
@@ -187,7 +182,6 @@ Public Class ICViewItem
             ' rows the grid holds when Print is pressed.
             If destout = 1 Or destout = 2 Then
                 Me.Cursor = Cursors.Default
-                msResponse = ""
                 msResponse = ConvertToHtmlFile()
                 Me.Cursor = Cursors.Default
                 Dim rptshow As New ShowHTMLRpt
@@ -237,8 +231,6 @@ Public Class ICViewItem
     ''' code, description and unit. Category and brand appear only in the group heading rows.
     ''' </summary>
     Private Function ConvertToHtmlFile() As String
-        Dim filestring As String = ""
-        Dim stwrite As IO.StreamWriter
         Dim HtmlString As New StringBuilder
 
         HtmlString.Append("<html xmlns='http://www.w3.org/1999/xhtml'>")
@@ -268,14 +260,6 @@ Public Class ICViewItem
 
 
         '' table header
-        Dim headerstring As String = ""
-        ' These lists are not used when the table is built. The header cells below are written out
-        ' one by one.
-        headerstring = "ROWID,ITEMCODE,ITEMDESC,PKNGUNIT,CATEDESC,BRANDDESC"
-
-        Dim headerstringstooltip As String = ""
-        headerstringstooltip = "ROWID"
-
         ''append paragraph tag to html stringbuilder
         HtmlString.Append("<p class='ex1'>")
         ''adding table tag to html stringbuilder
@@ -451,10 +435,7 @@ Public Class ICViewItem
         ''close html tag
         HtmlString.Append("</html>")
 
-        ''assign stringbuilder to string
-        filestring = HtmlString.ToString()
-
-        Return filestring
+        Return HtmlString.ToString()
     End Function
 
 End Class
