@@ -295,7 +295,7 @@ Public Class ICViewItem
         HtmlString.Append("</tr>")
         Dim msItemCate As String
         Dim msBrand As String
-        Dim xlong As Integer
+        Dim newHeading As Integer
 
         msItemCate = ""
         msBrand = ""
@@ -303,13 +303,13 @@ Public Class ICViewItem
         ' value, so the report groups correctly only because the query sorts by category, then
         ' brand. For rows (A,X), (A,X), (A,Y), headings appear before the first and third rows.
         For i As Integer = 0 To DataGridView1.Rows.Count - 1
-            xlong = 0
+            newHeading = 0
             ' itemcate verify
             If IsDBNull(DataGridView1.Rows(i).Cells("catedesc").Value) Then
                 msItemCate = ""
             Else
                 If msItemCate <> Trim(DataGridView1.Rows(i).Cells("catedesc").Value) Then
-                    xlong = 1
+                    newHeading = 1
                 End If
             End If
 
@@ -318,7 +318,7 @@ Public Class ICViewItem
                 msBrand = ""
             Else
                 If msBrand <> Trim(DataGridView1.Rows(i).Cells("branddesc").Value) Then
-                    xlong = 1
+                    newHeading = 1
                 End If
             End If
 
@@ -339,8 +339,8 @@ Public Class ICViewItem
             End If
 
             ''define new table row
-            ''check if $xlong then add multiplerows
-            If xlong >= 1 Then
+            ''check if $newHeading then add multiplerows
+            If newHeading >= 1 Then
                 ' A blank spacer row is followed by a heading row, keeping four cells so the table
                 ' columns stay aligned.
                 HtmlString.Append("<tr align='left' valign='top'>")
